@@ -1,0 +1,5 @@
+Module Principal
+    Sub Main()
+        Application.Run(New frmConexion())
+    End Sub
+End Module
