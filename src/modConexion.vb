@@ -10,16 +10,14 @@ Module modConexion
     Private infoConexionEmpresa(6) As String
 
     Public Class ItemData
-        Public ReadOnly Nombre As String
-        Public ReadOnly Valor As Integer
+        Private ReadOnly nombre As String
 
         Public Sub New(nombre As String, valor As Integer)
-            Me.Nombre = nombre
-            Me.Valor = valor
+            Me.nombre = nombre
         End Sub
 
         Public Overrides Function ToString() As String
-            Return Nombre
+            Return nombre
         End Function
     End Class
 

@@ -25,6 +25,7 @@ Public Class frmConexionTests
     End Function
 
     ' Runs the action and closes the message box that it shows; returns the message, Nothing if none.
+    ' Mono's message box form keeps its text in the non-public property UIAMessage.
     Private Function Mensaje(accion As Action) As String
         Dim texto As String = Nothing
         Dim reloj As New Timer With {.Interval = 100}
