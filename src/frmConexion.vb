@@ -52,7 +52,7 @@ Public Class frmConexion
 
     End Sub
 
-    Private Sub cmbConexion_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbTipoConexion.SelectedIndexChanged
+    Private Sub cmbTipoConexion_SelectedIndexChanged(sender As Object, e As EventArgs) Handles cmbTipoConexion.SelectedIndexChanged
         ' This matches the item text added in Load.
         If cmbTipoConexion.Text = "Local" Then
             txtServidor.Text = ""
@@ -62,7 +62,7 @@ Public Class frmConexion
         End If
     End Sub
 
-    Private Sub btnAceptar_Click(sender As Object, e As EventArgs) Handles btnGuardar.Click
+    Private Sub btnGuardar_Click(sender As Object, e As EventArgs) Handles btnGuardar.Click
         If txtUsuario.Text = "SYSDBA" Then
             GuardarConexionAdminPortalConfig()
             MsgBox("La conexión a la administración del Webservice fue guardada correctamente.",
