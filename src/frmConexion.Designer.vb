@@ -24,7 +24,7 @@ Partial Class frmConexion
     Private Sub InitializeComponent()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(frmConexion))
         Me.picLogo = New System.Windows.Forms.PictureBox()
-        Me.lblEscrba = New System.Windows.Forms.Label()
+        Me.lblEscriba = New System.Windows.Forms.Label()
         Me.lblUsuario = New System.Windows.Forms.Label()
         Me.lblContraseña = New System.Windows.Forms.Label()
         Me.txtContrasena = New System.Windows.Forms.TextBox()
@@ -53,14 +53,14 @@ Partial Class frmConexion
         Me.picLogo.TabIndex = 0
         Me.picLogo.TabStop = False
         '
-        'lblEscrba
+        'lblEscriba
         '
-        Me.lblEscrba.AutoSize = True
-        Me.lblEscrba.Location = New System.Drawing.Point(14, 97)
-        Me.lblEscrba.Name = "lblEscrba"
-        Me.lblEscrba.Size = New System.Drawing.Size(373, 17)
-        Me.lblEscrba.TabIndex = 1
-        Me.lblEscrba.Text = "Configure la conexión a la Administración del Portal:"
+        Me.lblEscriba.AutoSize = True
+        Me.lblEscriba.Location = New System.Drawing.Point(14, 97)
+        Me.lblEscriba.Name = "lblEscriba"
+        Me.lblEscriba.Size = New System.Drawing.Size(373, 17)
+        Me.lblEscriba.TabIndex = 1
+        Me.lblEscriba.Text = "Configure la conexión a la Administración del Portal:"
         '
         'lblUsuario
         '
@@ -215,7 +215,7 @@ Partial Class frmConexion
         Me.Controls.Add(Me.txtUsuario)
         Me.Controls.Add(Me.lblContraseña)
         Me.Controls.Add(Me.lblUsuario)
-        Me.Controls.Add(Me.lblEscrba)
+        Me.Controls.Add(Me.lblEscriba)
         Me.Controls.Add(Me.picLogo)
         Me.Font = New System.Drawing.Font("Verdana", 8.25!)
         Me.FormBorderStyle = System.Windows.Forms.FormBorderStyle.FixedSingle
@@ -232,7 +232,7 @@ Partial Class frmConexion
 
     End Sub
     Friend WithEvents picLogo As PictureBox
-    Friend WithEvents lblEscrba As Label
+    Friend WithEvents lblEscriba As Label
     Friend WithEvents lblUsuario As Label
     Friend WithEvents lblContraseña As Label
     Friend WithEvents txtContrasena As TextBox
