@@ -1,7 +1,7 @@
 Public Class frmConexion
     Private Sub frmConexion_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
-        Dim infoConexion(5) As String
+        Dim infoConexion() As String
 
         Path_archivo_ini = App_Path() + "config.ini"
 
@@ -11,8 +11,7 @@ Public Class frmConexion
         ' values are loaded after it.
         cmbTipoConexion.SelectedIndex = 0
 
-        ' The returned array replaces the one declared above and must hold at least seven entries,
-        ' since index 6 is read; index 4 is not used.
+        ' GetInfoConexionCap returns seven entries; index 4 is not used.
         infoConexion = GetInfoConexionCap()
         SeleccionarCmbByNombre(cmbTipoConexion, infoConexion(0))
         txtServidor.Text = infoConexion(1)
